@@ -2,8 +2,6 @@ Imports System.Net
 
 Public Class frmMain
 
-    Public Server As New clsServer()
-
     Private Sub frmMain_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Uses the same file name that frmMain_Load reads, so station changes carry over to
         ' the next run.
@@ -14,12 +12,6 @@ Public Class frmMain
         Server.ReadServer("ServerData.ini")
 
         Server.IPAddress = GetLocalIPAddress()
-
-        If (Server.Stations.Length > 0) Then
-            For i As Integer = 0 To Server.Stations.Length - 1
-                frmSetup.lstStations.Items.Add(Server.Stations(i).StationName)
-            Next
-        End If
 
         cmbStation.Items.Clear()
         For i As Integer = 0 To Server.Stations.Length - 1
