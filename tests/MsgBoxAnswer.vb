@@ -22,7 +22,7 @@ Public Class MsgBoxAnswer
         For Each box As Form In Application.OpenForms.Cast(Of Form).ToList()
             If box.GetType.Name = "MessageBoxForm" AndAlso Answered.Add(box) Then
                 Texts.Add(CStr(box.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
-                box.Controls.OfType(Of Button).First(Function(b) b.Text = Answer).PerformClick()
+                box.Controls.OfType(Of Button).First(Function(b) b.Text = Answer Or b.Text = "OK").PerformClick()
             End If
         Next
     End Sub
