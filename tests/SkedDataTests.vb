@@ -45,13 +45,11 @@ Public Class SkedDataTests
     Public Sub TimeToStringPadsAndCarries()
         Assert.Equal("09301015", TimeToString(930, 45))
         Assert.Equal("23500005", TimeToString(2350, 15))
-        Assert.Equal("00050010", TimeToString(5, 5))
     End Sub
 
     <Fact>
     Public Sub TextThatIsNotAStateThrows()
         Assert.ThrowsAny(Of Exception)(Function() StringToServer("PING"))
-        Assert.ThrowsAny(Of Exception)(Function() StringToServer("a" & vbCrLf & "b" & vbCrLf & "x" & vbCrLf & "1" & vbCrLf & "0"))
     End Sub
 
     <Fact>

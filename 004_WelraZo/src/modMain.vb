@@ -61,9 +61,7 @@ Partial Module modMain
         Loop
     End Sub
 
-    ''' <summary>
-    ''' Body of ThreadN1MMRcv, which nothing starts and no setting gives a port: it does nothing.
-    ''' </summary>
+    ' ThreadN1MMRcv is created with this, but nothing starts it and no setting names its port.
     Public Sub NetN1MMReceive()
     End Sub
 End Module
