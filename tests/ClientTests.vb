@@ -125,6 +125,15 @@ Public Class ClientTests
         Assert.Equal("DELSKED" & vbCrLf & "HOME" & vbCrLf & SkedToString(NewSked("W2XYZ", 800)), Received())
         Assert.Equal("ADDSKED" & vbCrLf & "HOME" & vbCrLf & SkedToString(NewSked("W2XYZ", 845)), Received())
 
+        ' An earlier sked sorted in while the window is open takes the row's index.
+        CType(Cell(4, 0), Button).PerformClick()
+        GalmeLin.modMain.Server.Stations(1).AddSked(NewSked("V1EEE", 700))
+        main.Render()
+        Forms.frmEditSked.mskTime.Text = "0845"
+        Forms.frmEditSked.cmdSave.PerformClick()
+        Assert.Equal("DELSKED" & vbCrLf & "HOME" & vbCrLf & SkedToString(NewSked("W2XYZ", 800)), Received())
+        Assert.Equal("ADDSKED" & vbCrLf & "HOME" & vbCrLf & SkedToString(NewSked("W2XYZ", 845)), Received())
+
         Using answer As New MsgBoxAnswer
             CType(Cell(4, 0), Button).PerformClick()
             Forms.frmEditSked.mskTime.Text = "2561"

@@ -93,7 +93,7 @@ Public Class frmEditSked
                 End If
 
                 'send to server
-                NetSend("DELSKED" & vbNewLine & Server.Stations(stationIndex).StationName & vbNewLine & SkedToString(Server.Stations(stationIndex).Skeds(skedIndex)))
+                NetSend("DELSKED" & vbNewLine & Server.Stations(stationIndex).StationName & vbNewLine & SkedToString(tempSked))
                 ' The old entry was deleted from its original station. The new one goes to the
                 ' station now chosen, so a sked can move between stations.
                 NetSend("ADDSKED" & vbNewLine & cmbStation.Text & vbNewLine & SkedToString(tempsked2))
