@@ -17,27 +17,30 @@ Public Class DummySenderTests
 
     <Fact>
     Public Sub SendsEachTypedLineAsOneDatagram()
-        Using receiver As New UdpClient(New IPEndPoint(IPAddress.Loopback, 0))
-            receiver.Client.ReceiveTimeout = 10000
-            Dim port As Integer = CType(receiver.Client.LocalEndPoint, IPEndPoint).Port
-            Dim sender As Process = StartSender()
-            Try
-                sender.StandardInput.WriteLine("127.0.0.1")
-                sender.StandardInput.WriteLine(port.ToString)
-                sender.StandardInput.WriteLine("first line")
-                sender.StandardInput.WriteLine("DELSKED")
-                sender.StandardInput.Flush()
+        ' The second address is the loopback network's broadcast address, as a subnet's would be.
+        For Each address As String In {"127.0.0.1", "127.255.255.255"}
+            Using receiver As New UdpClient(New IPEndPoint(IPAddress.Any, 0))
+                receiver.Client.ReceiveTimeout = 10000
+                Dim port As Integer = CType(receiver.Client.LocalEndPoint, IPEndPoint).Port
+                Dim sender As Process = StartSender()
+                Try
+                    sender.StandardInput.WriteLine(address)
+                    sender.StandardInput.WriteLine(port.ToString)
+                    sender.StandardInput.WriteLine("first line")
+                    sender.StandardInput.WriteLine("DELSKED")
+                    sender.StandardInput.Flush()
 
-                Dim remote As New IPEndPoint(IPAddress.Any, 0)
-                Assert.Equal("first line", Encoding.ASCII.GetString(receiver.Receive(remote)))
-                Assert.Equal("DELSKED", Encoding.ASCII.GetString(receiver.Receive(remote)))
-                sender.StandardOutput.ReadLine()
-                sender.StandardOutput.ReadLine()
-                Assert.Equal("Broadcasting on 127.0.0.1 port " & port.ToString, sender.StandardOutput.ReadLine())
-            Finally
-                sender.Kill()
-            End Try
-        End Using
+                    sender.StandardOutput.ReadLine()
+                    sender.StandardOutput.ReadLine()
+                    Assert.Equal("Broadcasting on " & address & " port " & port.ToString, sender.StandardOutput.ReadLine())
+                    Dim remote As New IPEndPoint(IPAddress.Any, 0)
+                    Assert.Equal("first line", Encoding.ASCII.GetString(receiver.Receive(remote)))
+                    Assert.Equal("DELSKED", Encoding.ASCII.GetString(receiver.Receive(remote)))
+                Finally
+                    If Not sender.HasExited Then sender.Kill()
+                End Try
+            End Using
+        Next
     End Sub
 
     <Fact>

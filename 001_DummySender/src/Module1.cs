@@ -14,7 +14,7 @@ namespace DummySender {
 
         static Module1()
         {
-            udpClient = new UdpClient();
+            udpClient = new UdpClient { EnableBroadcast = true };
             ip = "192.168.1.255";
             port = 12061;
         }
@@ -65,6 +65,7 @@ namespace DummySender {
             while (true)
             {
                 text = Console.ReadLine();
+                if (text == null) break;
                 try
                 {
                     dgram = Encoding.ASCII.GetBytes(text);
