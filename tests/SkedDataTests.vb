@@ -71,7 +71,7 @@ Public Class SkedDataTests
 
     <Fact>
     Public Sub RemoveStationKeepsTheRestInOrder()
-        For Each removed As String In {"A", "B", "C"}
+        For Each removed As String In {"A", "B", "C", "X"}
             Dim name As String = removed
             Dim state As New clsServer
             For Each station As String In {"A", "B", "C"}
@@ -100,11 +100,16 @@ Public Class SkedDataTests
 
     <Fact>
     Public Sub SkedsSortByDayThenTimeThenCallsign()
-        Dim skeds() As clsSked = {NewSked("f", "B", 900, 5, "Sunday"), NewSked("f", "Z", 1400, 5, "Saturday"),
+        Dim skeds() As clsSked = {NewSked("f", "T", 700, 5, "Tuesday"), NewSked("f", "B", 900, 5, "Sunday"),
+                                  NewSked("f", "Z", 1400, 5, "Saturday"), NewSked("f", "M", 600, 5, "Monday"),
                                   NewSked("f", "B", 800, 5, "Saturday"), NewSked("f", "A", 800, 5, "Saturday")}
         Array.Sort(skeds)
-        Assert.Equal({"A", "B", "Z", "B"}, skeds.Select(Function(s) s.Callsign))
+        Assert.Equal({"A", "B", "Z", "B", "M", "T"}, skeds.Select(Function(s) s.Callsign))
         Assert.Equal("Sunday", skeds(3).SkedDate)
+        ' Each way round, so that no two days both come first.
+        Assert.Equal(1, skeds(4).CompareTo(skeds(0)))
+        Assert.Equal(1, skeds(5).CompareTo(skeds(4)))
+        Assert.Equal(-1, skeds(4).CompareTo(skeds(5)))
     End Sub
 
 End Class

@@ -30,6 +30,7 @@ Public Class clsServer
                 Exit For
             End If
         Next
+        If count = Stations.Length Then Exit Sub
 
         If Stations.Length = 1 Then
             ReDim Stations(-1)
@@ -166,12 +167,15 @@ Public Class clsSked
                     Return Me.Callsign.CompareTo(otherSked.Callsign)
                 End If
             Else
-                ' Different dates never compare equal. The result is 1 only when the other date
-                ' names Saturday and this one lacks Monday, or the other names Sunday and this one
-                ' names Monday. Otherwise it is -1.
-                If otherSked.SkedDate.Contains("Saturday") And Not Me.SkedDate.Contains("Monday") Then
+                ' Different dates never compare equal. They order by the day they name, in the week
+                ' from Saturday, the first day offered, to Friday; dates naming the same day (or none)
+                ' order by their text.
+                Dim days() As String = {"Saturday", "Sunday", "Monday", "Tuesday", "Wednesday", "Thursday", "Friday"}
+                Dim myDay As Integer = Array.FindIndex(days, Function(d) Me.SkedDate.Contains(d))
+                Dim otherDay As Integer = Array.FindIndex(days, Function(d) otherSked.SkedDate.Contains(d))
+                If otherDay < myDay Then
                     Return 1
-                ElseIf otherSked.SkedDate.Contains("Sunday") And Me.SkedDate.Contains("Monday") Then
+                ElseIf otherDay = myDay And String.CompareOrdinal(SkedDate, otherSked.SkedDate) > 0 Then
                     Return 1
                 Else
                     Return -1
