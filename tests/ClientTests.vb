@@ -168,6 +168,11 @@ Public Class ClientTests
             GalmeLin.modMain.Server.IPAddress = Nothing
             Forms.frmSetup.Show()
             Forms.frmSetup.mskServerIP.Text = "127.0.0.1"
+            Using answer As New MsgBoxAnswer
+                Forms.frmSetup.txtClientSendPort.Text = "abc"
+                Forms.frmSetup.cmdSave.PerformClick()
+                Assert.Equal("Invalid Port!", answer.Texts.Single())
+            End Using
             Forms.frmSetup.txtClientSendPort.Text = port.ToString
             Forms.frmSetup.cmdSave.PerformClick()
             NetSend("PING")

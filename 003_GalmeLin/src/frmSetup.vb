@@ -18,8 +18,12 @@ Public Class frmSetup
     End Sub
 
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
+        ' Empty or non-numeric port text keeps the window open and writes nothing back.
+        If Not Integer.TryParse(txtServerSendPort.Text, Nothing) Or Not Integer.TryParse(txtClientSendPort.Text, Nothing) Then
+            MsgBox("Invalid Port!", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Error")
+            Exit Sub
+        End If
         Server.IPAddress = mskServerIP.Text
-        ' Empty or non-numeric port text throws a FormatException here, before Close is reached.
         Server.ServerSendPort = Convert.ToInt32(txtServerSendPort.Text)
         Server.ClientSendPort = Convert.ToInt32(txtClientSendPort.Text)
 
