@@ -103,6 +103,13 @@ Public Class ServerTests
                               sender.Send(dgram, dgram.Length, serverPort)
                               Return StringToServer(Encoding.ASCII.GetString(clients.Receive(Nothing)))
                           End Function
+                ' Exclusive, as a program binding without SO_REUSEADDR holds the port.
+                Using busy As New Socket(AddressFamily.InterNetwork, SocketType.Dgram, ProtocolType.Udp) With {.ExclusiveAddressUse = True}, answer As New MsgBoxAnswer
+                    busy.Bind(New IPEndPoint(IPAddress.Any, Server.ClientSendPort))
+                    main.cmdStart.PerformClick()
+                    Assert.Single(answer.Texts)
+                    Assert.False(ServerUp)
+                End Using
                 main.cmdStart.PerformClick()
                 Assert.True(ServerUp)
 
@@ -144,6 +151,9 @@ Public Class ServerTests
                 setup.lstStations.SelectedItem = "CHARLIE"
                 setup.cmdEdit.PerformClick()
                 Dim edit As frmEditStation = Forms.frmEditStation
+                edit.txtStationName.Text = "ALPHA"
+                edit.Close()
+                Assert.True(edit.Visible)
                 edit.txtStationName.Text = "DELTA"
                 edit.mskStationIP.Text = "10.0.0.4"
                 edit.txtAddFrequency.Text = "7.040"
@@ -156,6 +166,13 @@ Public Class ServerTests
                 setup.cmdRemove.PerformClick()
                 Assert.Equal({"ALPHA", "HOME"}, Server.Stations.Select(Function(s) s.StationName))
                 Assert.Equal({"ALPHA", "HOME"}, setup.lstStations.Items.Cast(Of String))
+                Dim port As Integer = Server.ClientSendPort
+                setup.txtClientSendPort.Text = "abc"
+                setup.Close()
+                Assert.True(setup.Visible)
+                Assert.Equal(port, Server.ClientSendPort)
+                Assert.Equal("Invalid Port!", answer.Texts.Last())
+                setup.txtClientSendPort.Text = port.ToString
             End Using
             setup.Close()
             main.Close()

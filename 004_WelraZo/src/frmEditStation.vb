@@ -19,16 +19,17 @@ Public Class frmEditStation
         Next i
     End Sub
 
-    Private Sub frmEditStation_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmEditStation_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim i As Integer
         Dim stationNameIndex As Integer
 
-        ' The form is already closed here. Returning keeps the old name and IP, but frequency
+        ' Returning keeps the form open and the old name and IP in force, but frequency
         ' edits were written to the station as they were made.
         If txtStationName.Text <> Server.Stations(stationIndex).StationName Then
             For i = 0 To Server.Stations.Length - 1
                 If Server.Stations(i).StationName = txtStationName.Text Then
                     MsgBox("Station with this name already exists.", MsgBoxStyle.Critical, "Error")
+                    e.Cancel = True
                     Return
                 End If
             Next i
@@ -38,6 +39,7 @@ Public Class frmEditStation
             For i = 0 To Server.Stations.Length - 1
                 If Server.Stations(i).StationIP = mskStationIP.Text Then
                     MsgBox("Station with this IP already exists.", MsgBoxStyle.Critical, "Error")
+                    e.Cancel = True
                     Return
                 End If
             Next i

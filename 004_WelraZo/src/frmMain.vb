@@ -222,7 +222,13 @@ Public Class frmMain
 
         ' The receiver listens on ClientSendPort, while sending goes to BroadcastIP on
         ' ServerSendPort.
-        rcvUdpClient = New UdpClient(Server.ClientSendPort)
+        ' A port already in use leaves everything as it was, so that Start can be tried again.
+        Try
+            rcvUdpClient = New UdpClient(Server.ClientSendPort)
+        Catch ex As Exception
+            MsgBox(ex.Message, vbCritical, "Error")
+            Return False
+        End Try
         ThreadRcv.Start()
 
         Try

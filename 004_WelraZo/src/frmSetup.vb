@@ -17,15 +17,20 @@ Public Class frmSetup
         txtBroadcastIP.Text = Server.BroadcastIP
     End Sub
 
-    Private Sub frmSetup_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmSetup_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The main combo is rebuilt from Stations so that adds and removes made here appear there.
         frmMain.cmbStation.Items.Clear()
         For i = 0 To Server.Stations.Length - 1
             frmMain.cmbStation.Items.Add(Server.Stations(i).StationName)
         Next
 
-        ' The port boxes must hold whole-number text that fits an Int32, or Convert.ToInt32 throws
+        ' The port boxes must hold whole-number text that fits an Int32, or the window stays open
         ' here. The broadcast IP, client name and title below are then not updated.
+        If Not Integer.TryParse(txtServerSendPort.Text, Nothing) Or Not Integer.TryParse(txtClientSendPort.Text, Nothing) Then
+            MsgBox("Invalid Port!", MsgBoxStyle.Critical, "Error")
+            e.Cancel = True
+            Exit Sub
+        End If
         Server.ServerSendPort = Convert.ToInt32(txtServerSendPort.Text)
         Server.ClientSendPort = Convert.ToInt32(txtClientSendPort.Text)
 
