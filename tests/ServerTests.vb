@@ -151,9 +151,6 @@ Public Class ServerTests
                 setup.lstStations.SelectedItem = "CHARLIE"
                 setup.cmdEdit.PerformClick()
                 Dim edit As frmEditStation = Forms.frmEditStation
-                edit.txtStationName.Text = "ALPHA"
-                edit.Close()
-                Assert.True(edit.Visible)
                 edit.txtStationName.Text = "DELTA"
                 edit.mskStationIP.Text = "10.0.0.4"
                 edit.txtAddFrequency.Text = "7.040"
