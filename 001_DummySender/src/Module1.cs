@@ -1,13 +1,10 @@
-using Microsoft.VisualBasic;
-using Microsoft.VisualBasic.CompilerServices;
 using System;
 using System.Net;
 using System.Net.Sockets;
 using System.Text;
 
 namespace DummySender {
-    [StandardModule]
-    internal sealed class Module1 {
+    internal static class Module1 {
         public static UdpClient udpClient;
         public static string ip;
         public static int port;
@@ -32,36 +29,28 @@ namespace DummySender {
             {
                 port = Convert.ToInt32(Console.ReadLine());
             }
-            catch (Exception obj)
+            catch (Exception ex)
             {
-                ProjectData.SetProjectError(obj);
-                Exception ex = obj;
                 Console.WriteLine("Invalid port");
                 Console.WriteLine(ex.Message);
                 Console.WriteLine("Press any key to exit");
                 Console.ReadKey();
-                ProjectData.ClearProjectError();
                 return;
             }
             try
             {
                 udpClient.Connect(IPAddress.Parse(ip), port);
             }
-            catch (Exception obj)
+            catch (Exception ex)
             {
-                ProjectData.SetProjectError(obj);
-                Exception ex = obj;
                 Console.WriteLine("Failed to connect. Check that IP and port are valid.");
                 Console.WriteLine(ex.Message);
                 Console.WriteLine("Press any key to exit");
                 Console.ReadKey();
-                ProjectData.ClearProjectError();
                 return;
             }
 
-            dgram = new byte[0];
             Console.WriteLine("Broadcasting on " + ip + " port " + port.ToString());
-            text = "";
             while (true)
             {
                 text = Console.ReadLine();
@@ -71,13 +60,10 @@ namespace DummySender {
                     dgram = Encoding.ASCII.GetBytes(text);
                     udpClient.Send(dgram, dgram.Length);
                 }
-                catch (Exception obj)
+                catch (Exception ex)
                 {
-                    ProjectData.SetProjectError(obj);
-                    Exception ex = obj;
                     Console.WriteLine("Send failed.");
                     Console.WriteLine(ex.Message);
-                    ProjectData.ClearProjectError();
                 }
             }
         }
