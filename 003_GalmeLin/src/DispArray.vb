@@ -14,108 +14,108 @@ Public Class DispArray : Inherits CollectionBase
         HostTable = host_table
 
         Dim btnFont As New Font("Wingdings 2", 13, FontStyle.Regular)
-        Dim sborders As New Padding(0, 0, 0, 0)
+        Dim noMargin As New Padding(0, 0, 0, 0)
 
-        'Callsign
-        For ctlsGroupThingCount As Integer = 0 To 13
-            Dim tekst As New TextBox
-            List.Add(tekst)
-            HostForm.Controls.Add(tekst)
+        'day
+        For row As Integer = 0 To 13
+            Dim cell As New TextBox
+            List.Add(cell)
+            HostForm.Controls.Add(cell)
             ' The table add comes last, so the table ends up as the parent of each control.
-            HostTable.Controls.Add(tekst, 0, ctlsGroupThingCount + 1)
-            tekst.Dock = DockStyle.Fill
-            tekst.ReadOnly = True
-            tekst.TextAlign = HorizontalAlignment.Center
-            tekst.BackColor = Color.White
-            tekst.Tag = ctlsGroupThingCount
-            tekst.TabStop = False
+            HostTable.Controls.Add(cell, 0, row + 1)
+            cell.Dock = DockStyle.Fill
+            cell.ReadOnly = True
+            cell.TextAlign = HorizontalAlignment.Center
+            cell.BackColor = Color.White
+            cell.Tag = row
+            cell.TabStop = False
         Next
 
-        For ctlsGroupThingCount As Integer = 0 To 13
-            Dim tekst As New MaskedTextBox()
-            List.Add(tekst)
-            HostForm.Controls.Add(tekst)
-            HostTable.Controls.Add(tekst, 1, ctlsGroupThingCount + 1)
-            tekst.Dock = DockStyle.Fill
-            tekst.ReadOnly = True
-            tekst.TextAlign = HorizontalAlignment.Center
-            tekst.BackColor = Color.White
-            tekst.Mask = "##:## - ##:##"
+        For row As Integer = 0 To 13
+            Dim cell As New MaskedTextBox()
+            List.Add(cell)
+            HostForm.Controls.Add(cell)
+            HostTable.Controls.Add(cell, 1, row + 1)
+            cell.Dock = DockStyle.Fill
+            cell.ReadOnly = True
+            cell.TextAlign = HorizontalAlignment.Center
+            cell.BackColor = Color.White
+            cell.Mask = "##:## - ##:##"
             ' Text holds only the eight digits. For example, "14:00 - 14:30" reads as "14001430".
-            tekst.TextMaskFormat = MaskFormat.ExcludePromptAndLiterals
-            tekst.Tag = ctlsGroupThingCount + 14
-            tekst.TabStop = False
+            cell.TextMaskFormat = MaskFormat.ExcludePromptAndLiterals
+            cell.Tag = row + 14
+            cell.TabStop = False
         Next
 
-        'name/loc
-        For ctlsGroupThingCount As Integer = 0 To 13
-            Dim tekst As New TextBox
-            List.Add(tekst)
-            HostForm.Controls.Add(tekst)
-            HostTable.Controls.Add(tekst, 2, ctlsGroupThingCount + 1)
-            tekst.Dock = DockStyle.Fill
-            tekst.ReadOnly = True
-            tekst.TextAlign = HorizontalAlignment.Center
-            tekst.BackColor = Color.White
-            tekst.Tag = ctlsGroupThingCount + 28
-            tekst.TabStop = False
+        'freq/mode
+        For row As Integer = 0 To 13
+            Dim cell As New TextBox
+            List.Add(cell)
+            HostForm.Controls.Add(cell)
+            HostTable.Controls.Add(cell, 2, row + 1)
+            cell.Dock = DockStyle.Fill
+            cell.ReadOnly = True
+            cell.TextAlign = HorizontalAlignment.Center
+            cell.BackColor = Color.White
+            cell.Tag = row + 28
+            cell.TabStop = False
         Next
 
-        'date
-        For ctlsGroupThingCount As Integer = 0 To 13
-            Dim tekst As New TextBox
-            List.Add(tekst)
-            HostForm.Controls.Add(tekst)
-            HostTable.Controls.Add(tekst, 3, ctlsGroupThingCount + 1)
-            tekst.Dock = DockStyle.Fill
-            tekst.ReadOnly = True
-            tekst.TextAlign = HorizontalAlignment.Center
-            tekst.BackColor = Color.White
-            tekst.Tag = ctlsGroupThingCount + 42
-            tekst.TabStop = False
+        'call/grid
+        For row As Integer = 0 To 13
+            Dim cell As New TextBox
+            List.Add(cell)
+            HostForm.Controls.Add(cell)
+            HostTable.Controls.Add(cell, 3, row + 1)
+            cell.Dock = DockStyle.Fill
+            cell.ReadOnly = True
+            cell.TextAlign = HorizontalAlignment.Center
+            cell.BackColor = Color.White
+            cell.Tag = row + 42
+            cell.TabStop = False
         Next
 
         'edit
-        For ctlsGroupThingCount As Integer = 0 To 13
-            Dim tekst As New Button
-            List.Add(tekst)
-            HostForm.Controls.Add(tekst)
-            HostTable.Controls.Add(tekst, 4, ctlsGroupThingCount + 1)
-            tekst.Dock = DockStyle.Fill
-            tekst.Tag = ctlsGroupThingCount + 56
-            AddHandler tekst.Click, AddressOf EditButtonClick
-            AddHandler tekst.MouseEnter, AddressOf EditMouseMove
-            tekst.TabStop = False
-            tekst.Font = btnFont
-            tekst.TextAlign = ContentAlignment.TopCenter
-            tekst.Text = "$"
-            tekst.Margin = sborders
-            tekst.FlatStyle = FlatStyle.Popup
-        Next 'ctlsGroupThingCount
+        For row As Integer = 0 To 13
+            Dim button As New Button
+            List.Add(button)
+            HostForm.Controls.Add(button)
+            HostTable.Controls.Add(button, 4, row + 1)
+            button.Dock = DockStyle.Fill
+            button.Tag = row + 56
+            AddHandler button.Click, AddressOf EditButtonClick
+            AddHandler button.MouseEnter, AddressOf EditMouseMove
+            button.TabStop = False
+            button.Font = btnFont
+            button.TextAlign = ContentAlignment.TopCenter
+            button.Text = "$"
+            button.Margin = noMargin
+            button.FlatStyle = FlatStyle.Popup
+        Next 'row
 
         'delete
-        For ctlsGroupThingCount As Integer = 0 To 13
-            Dim tekst As New Button
-            List.Add(tekst)
-            HostForm.Controls.Add(tekst)
-            HostTable.Controls.Add(tekst, 5, ctlsGroupThingCount + 1)
-            tekst.Dock = DockStyle.Fill
-            tekst.Tag = ctlsGroupThingCount + 70
-            AddHandler tekst.Click, AddressOf DeleteButtonClick
-            AddHandler tekst.MouseEnter, AddressOf DeleteMouseMove
-            tekst.TabStop = False
-            tekst.Margin = sborders
-            tekst.Text = "O"
-            tekst.FlatStyle = FlatStyle.Popup
-            tekst.Font = btnFont
-        Next 'ctlsGroupThingCount
+        For row As Integer = 0 To 13
+            Dim button As New Button
+            List.Add(button)
+            HostForm.Controls.Add(button)
+            HostTable.Controls.Add(button, 5, row + 1)
+            button.Dock = DockStyle.Fill
+            button.Tag = row + 70
+            AddHandler button.Click, AddressOf DeleteButtonClick
+            AddHandler button.MouseEnter, AddressOf DeleteMouseMove
+            button.TabStop = False
+            button.Margin = noMargin
+            button.Text = "O"
+            button.FlatStyle = FlatStyle.Popup
+            button.Font = btnFont
+        Next 'row
 
     End Sub
 
 
     ''' <summary>
-    ''' Indexes follow the Tag layout: 28-55 are the name and date boxes, and 56-83 are the edit and
-    ''' delete buttons. Anything outside 0-83 returns -1 as an Object, not a control.
+    ''' Indexes follow the Tag layout: 28-55 are the frequency and callsign boxes, and 56-83 are the
+    ''' edit and delete buttons. Anything outside 0-83 returns -1 as an Object, not a control.
     ''' </summary>
     Default Public ReadOnly Property Item(ByVal Index As Integer) As Object
         Get
