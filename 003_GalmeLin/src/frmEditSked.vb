@@ -57,26 +57,26 @@ Public Class frmEditSked
                 Me.Close()
             Else
 
-                Dim tempsked2 As New clsSked
-                tempsked2.Callsign = txtCallsign.Text
+                Dim newSked As New clsSked
+                newSked.Callsign = txtCallsign.Text
                 Try
-                    tempsked2.Duration = Convert.ToInt32(mskDuration.Text)
+                    newSked.Duration = Convert.ToInt32(mskDuration.Text)
                 Catch
                     ' A blank or non-numeric duration falls back to 5 minutes, the form's default.
-                    tempsked2.Duration = 5
+                    newSked.Duration = 5
                 End Try
 
-                tempsked2.Frequency = cmbFrequency.Text
-                tempsked2.SkedDate = cmbSkedDate.Text
+                newSked.Frequency = cmbFrequency.Text
+                newSked.SkedDate = cmbSkedDate.Text
                 Try
                     ' The mask drops the colon, so "09:30" converts to 930.
-                    tempsked2.Time = Convert.ToInt32(mskTime.Text)
+                    newSked.Time = Convert.ToInt32(mskTime.Text)
                 Catch
                     MsgBox("Invalid Sked Time!", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Error")
                     Exit Sub
                 End Try
                 ' Rejects hours above 23 and minutes above 59, e.g. 2400 and 1260.
-                If tempsked2.Time > 2359 Or tempsked2.Time Mod 100 > 59 Or tempsked2.Time < 0 Then
+                If newSked.Time > 2359 Or newSked.Time Mod 100 > 59 Or newSked.Time < 0 Then
                     MsgBox("Invalid Sked Time!", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Error")
                     Exit Sub
                 End If
@@ -96,7 +96,7 @@ Public Class frmEditSked
                 NetSend("DELSKED" & vbNewLine & Server.Stations(stationIndex).StationName & vbNewLine & SkedToString(tempSked))
                 ' The old entry was deleted from its original station. The new one goes to the
                 ' station now chosen, so a sked can move between stations.
-                NetSend("ADDSKED" & vbNewLine & cmbStation.Text & vbNewLine & SkedToString(tempsked2))
+                NetSend("ADDSKED" & vbNewLine & cmbStation.Text & vbNewLine & SkedToString(newSked))
                 Me.Close()
             End If
         End If

@@ -40,21 +40,21 @@ Public Class frmEditSked
             Exit Sub
         End If
 
-        Dim tempsked2 As New clsSked
-        tempsked2.Callsign = txtCallsign.Text
+        Dim newSked As New clsSked
+        newSked.Callsign = txtCallsign.Text
         Try
-            tempsked2.Duration = Convert.ToInt32(mskDuration.Text)
+            newSked.Duration = Convert.ToInt32(mskDuration.Text)
         Catch
-            tempsked2.Duration = 5
+            newSked.Duration = 5
         End Try
-        tempsked2.Frequency = cmbFrequency.Text
-        tempsked2.SkedDate = cmbSkedDate.Text
+        newSked.Frequency = cmbFrequency.Text
+        newSked.SkedDate = cmbSkedDate.Text
         Try
-            tempsked2.Time = Convert.ToInt32(mskTime.Text)
+            newSked.Time = Convert.ToInt32(mskTime.Text)
         Catch
-            tempsked2.Time = -1
+            newSked.Time = -1
         End Try
-        If tempsked2.Time > 2359 Or tempsked2.Time Mod 100 > 59 Or tempsked2.Time < 0 Then
+        If newSked.Time > 2359 Or newSked.Time Mod 100 > 59 Or newSked.Time < 0 Then
             MsgBox("Invalid Sked Time!", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Error")
             Exit Sub
         End If
@@ -66,7 +66,7 @@ Public Class frmEditSked
         End If
 
         Server.Stations(stationIndex).RemoveSked(Server.Stations(stationIndex).FindSked(tempSked))
-        Server.Stations(newStationIndex).AddSked(tempsked2)
+        Server.Stations(newStationIndex).AddSked(newSked)
         NetSend(ServerToString(Server))
         ToRender = True
         Me.Close()
