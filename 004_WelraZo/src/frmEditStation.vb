@@ -76,7 +76,7 @@ Public Class frmEditStation
     Private Sub txtAddFrequency_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtAddFrequency.KeyPress
         ' Enter adds the frequency as the Add button does. Handled keeps the key from reaching the
         ' text box.
-        If Asc(e.KeyChar) = 13 Then
+        If Asc(e.KeyChar) = Keys.Enter Then
             Server.Stations(stationIndex).Frequencies.Add(txtAddFrequency.Text)
             lstFrequencies.Items.Add(txtAddFrequency.Text)
             txtAddFrequency.Text = ""

@@ -231,12 +231,11 @@ Partial Public Class frmMain
                 For i = 0 To Server.Stations(index).Skeds.Length - 1
                     Dim sked As clsSked = Server.Stations(index).Skeds(i)
                     If sked.SkedDate.Contains(today) Then
-                        Dim temp As String = TimeToString(sked.Time, sked.Duration)
                         ' The slice at offset 4, length 4 is read as an HHMM number and compared
                         ' with timenow. A sked whose slice is earlier than now has passed, so the
                         ' index moves past it. Because Skeds are sorted, the last passed sked
                         ' today decides which sked is next.
-                        If Convert.ToInt32(temp.Substring(4, 4)) < timenow Then
+                        If Convert.ToInt32(TimeToString(sked.Time, sked.Duration).Substring(4, 4)) < timenow Then
                             frmNextSked.skedIndex = i + 1
                             Try
                                 ' This line only checks that index i + 1 exists. When it does not,
@@ -248,7 +247,6 @@ Partial Public Class frmMain
                             End Try
                         End If
                     End If
-                    sked = Nothing
                 Next
                 Me.RenderNextSked()
                 ToRender = True

@@ -143,15 +143,15 @@ Public Class frmMain
         ' Changing the station scrolls back to the top, and its frequency list replaces the old
         ' one with the first entry preselected.
         displayPosition = 0
-        Dim temp As Integer
-        temp = Server.FindStation(cmbStation.Text)
-        If temp = -1 Then
+        Dim stationIndex As Integer
+        stationIndex = Server.FindStation(cmbStation.Text)
+        If stationIndex = -1 Then
             MsgBox("Invalid Station - Cannot Display Skeds", vbCritical, "Error")
         Else
             cmbFrequency.Items.Clear()
-            If Server.Stations(temp).Frequencies.Count > 0 Then
-                For i = 0 To Server.Stations(temp).Frequencies.Count - 1
-                    cmbFrequency.Items.Add(Server.Stations(temp).Frequencies(i))
+            If Server.Stations(stationIndex).Frequencies.Count > 0 Then
+                For i = 0 To Server.Stations(stationIndex).Frequencies.Count - 1
+                    cmbFrequency.Items.Add(Server.Stations(stationIndex).Frequencies(i))
                 Next
                 cmbFrequency.Text = cmbFrequency.Items(0)
             End If

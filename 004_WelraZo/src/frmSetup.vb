@@ -87,7 +87,7 @@ Public Class frmSetup
 
     Private Sub mskStationIP_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles mskStationIP.KeyPress
         'check if enter key was pressed
-        If Asc(e.KeyChar) = 13 Then
+        If Asc(e.KeyChar) = Keys.Enter Then
             ' This repeats the checks and steps in cmdAddStation_Click, so a change to one must be
             ' made in both.
             If Server.Stations.Length > 0 Then
